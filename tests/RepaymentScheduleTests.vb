@@ -12,17 +12,19 @@ Public Class RepaymentScheduleTests
         Return client.PostAsync("Repayment.axd", New StringContent(csv)).Result.Content.ReadAsStringAsync().Result
     End Function
 
+    Private Shared ReadOnly Rows() As String = {"1,2027-01-05,8792", "2,2027-02-05,8792", "3,2027-03-05,8792"}
+
     Private Shared Sub AssertGrid(ByVal html As String)
         Assert.Contains("<th scope=""col"">Instalment</th><th scope=""col"">Due Date</th><th scope=""col"">EMI</th>", html)
-        Assert.Contains("<td>1</td><td>2027-01-05</td><td>8792</td>", html)
-        Assert.Contains("<td>2</td><td>2027-02-05</td><td>8792</td>", html)
-        Assert.Contains("<td>3</td><td>2027-03-05</td><td>8792</td>", html)
+        For Each row As String In Rows
+            Assert.Contains("<td>" & row.Replace(",", "</td><td>") & "</td>", html)
+        Next
     End Sub
 
     <Fact>
     Public Sub ScheduleShowsEveryRowAndSurvivesPostBack()
         Using client As HttpClient = site.NewClient()
-            Dim html As String = PostSchedule(client, "Instalment,Due Date,EMI" & vbLf & "1,2027-01-05,8792" & vbLf & "2,2027-02-05,8792" & vbLf & "3,2027-03-05,8792" & vbLf)
+            Dim html As String = PostSchedule(client, "Instalment,Due Date,EMI" & vbLf & String.Join(vbLf, Rows) & vbLf)
             AssertGrid(html)
             Dim viewState As String = Regex.Match(html, "id=""__VIEWSTATE"" value=""([^""]*)""").Groups(1).Value
             Dim form As New FormUrlEncodedContent({New KeyValuePair(Of String, String)("__VIEWSTATE", viewState)})
