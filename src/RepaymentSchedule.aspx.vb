@@ -37,7 +37,7 @@ Public Class RepaymentSchedule
             ' With no "Repayment" entry in session, the page shows neither the grid nor the
             ' message.
             If Not Session("Repayment") Is Nothing Then
-                Dim dt As New DataTable
+                Dim dt As DataTable
                 ' A session value that is not a DataTable throws here and is reported by the catch
                 ' below.
                 dt = Session("Repayment")
