@@ -12,10 +12,11 @@ Public Class RepaymentScheduleTests
         Return client.PostAsync("Repayment.axd", New StringContent(csv)).Result.Content.ReadAsStringAsync().Result
     End Function
 
+    Private Const Header As String = "Instalment,Due Date,EMI"
     Private Shared ReadOnly Rows() As String = {"1,2027-01-05,8792", "2,2027-02-05,8792", "3,2027-03-05,8792"}
 
     Private Shared Sub AssertGrid(ByVal html As String)
-        Assert.Contains("<th scope=""col"">Instalment</th><th scope=""col"">Due Date</th><th scope=""col"">EMI</th>", html)
+        Assert.Contains("<th scope=""col"">" & Header.Replace(",", "</th><th scope=""col"">") & "</th>", html)
         For Each row As String In Rows
             Assert.Contains("<td>" & row.Replace(",", "</td><td>") & "</td>", html)
         Next
@@ -24,7 +25,7 @@ Public Class RepaymentScheduleTests
     <Fact>
     Public Sub ScheduleShowsEveryRowAndSurvivesPostBack()
         Using client As HttpClient = site.NewClient()
-            Dim html As String = PostSchedule(client, "Instalment,Due Date,EMI" & vbLf & String.Join(vbLf, Rows) & vbLf)
+            Dim html As String = PostSchedule(client, Header & vbLf & String.Join(vbLf, Rows) & vbLf)
             AssertGrid(html)
             Dim viewState As String = Regex.Match(html, "id=""__VIEWSTATE"" value=""([^""]*)""").Groups(1).Value
             Dim form As New FormUrlEncodedContent({New KeyValuePair(Of String, String)("__VIEWSTATE", viewState)})
@@ -37,7 +38,7 @@ Public Class RepaymentScheduleTests
         Dim config As XDocument = XDocument.Load(Path.Combine(site.Root, "src", "Web.config"))
         Dim message As String = config.Descendants("add").First(Function(a) a.@key = "JointDetails.Hd_JointDetails.3232").@value
         Using client As HttpClient = site.NewClient()
-            Dim html As String = PostSchedule(client, "Instalment,Due Date,EMI" & vbLf)
+            Dim html As String = PostSchedule(client, Header & vbLf)
             Assert.Matches("<span id=""uxMessageInfo"" style=""[^""]*color:Red[^""]*"">" & Regex.Escape(message) & "</span>", html)
             Assert.DoesNotContain("<td>", html)
         End Using
